@@ -427,7 +427,7 @@ Public Class frmMain
     End Sub 'SyncUIToControl
 
     ''' <summary>
-    ''' Success is reported by whether TCP.Client is Nothing after closing. Exceptions are dropped
+    ''' Success is reported by whether TCP is still connected after closing. Exceptions are dropped
     ''' without a message.
     ''' </summary>
     Private Sub BtnDisconnect_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles BtnDisconnect.Click
@@ -438,7 +438,7 @@ Public Class frmMain
                 stm.Close()
                 TCP.Close()
             End If
-            If IsNothing(TCP.Client) Then
+            If Not TCP.Connected Then
                 AddLB("Close OK")
                 Exit Sub
             Else
