@@ -21,6 +21,8 @@ Public Class SerialPort
 
     Private Port As FileStream
     Private ReadOnly Received As New Text.StringBuilder
+    ''' <summary>The port that has each device open.</summary>
+    Private Shared ReadOnly Owners As New Dictionary(Of String, SerialPort)
 
     Public ReadOnly Property IsOpen() As Boolean
         Get
@@ -30,14 +32,22 @@ Public Class SerialPort
 
     Public Sub Open()
         Dim Stream As New FileStream(PortName, FileMode.Open, FileAccess.ReadWrite, FileShare.ReadWrite, 1)
-        Dim Reader As New Thread(Sub() Read(Stream))
+        Dim Device As String = PortName
+        Dim Reader As New Thread(Sub() Read(Stream, Device))
         Port = Stream
+        SyncLock Owners
+            Owners(Device) = Me
+        End SyncLock
         Reader.IsBackground = True
         Reader.Start()
     End Sub
 
     Public Sub Close()
-        If Port IsNot Nothing Then Port.Close()
+        If Port Is Nothing Then Exit Sub
+        SyncLock Owners
+            If Owners(PortName) Is Me Then Owners.Remove(PortName)
+        End SyncLock
+        Port.Close()
         Port = Nothing
     End Sub
 
@@ -56,25 +66,33 @@ Public Class SerialPort
     End Function
 
     ''' <summary>
-    ''' A read still waiting when its stream closed takes the device's next bytes, so it hands them
-    ''' to the port as it is then: once reopened, they are not lost.
+    ''' A read still waiting when its stream closed takes the device's next bytes, so each read
+    ''' hands them to the port that has the device open then: after a reopen they are not lost.
     ''' </summary>
-    Private Sub Read(ByVal Stream As FileStream)
+    Private Shared Sub Read(ByVal Stream As FileStream, ByVal Device As String)
         Dim Buffer(1023) As Byte
         Dim Count As Integer
+        Dim Owner As SerialPort = Nothing
         Try
             Do
                 Count = Stream.Read(Buffer, 0, Buffer.Length)
-                If Count = 0 Or Not IsOpen Then Exit Do
-                SyncLock Received
-                    Received.Append(Text.Encoding.ASCII.GetString(Buffer, 0, Count))
+                If Count = 0 Then Exit Do
+                SyncLock Owners
+                    Owners.TryGetValue(Device, Owner)
                 End SyncLock
-                ' The args' constructor is not public.
-                RaiseEvent DataReceived(Me, CType(Activator.CreateInstance(GetType(SerialDataReceivedEventArgs), _
-                    BindingFlags.NonPublic Or BindingFlags.Instance, Nothing, New Object() {SerialData.Chars}, Nothing), SerialDataReceivedEventArgs))
-            Loop While Stream Is Port
+                If Owner IsNot Nothing Then Owner.Receive(Text.Encoding.ASCII.GetString(Buffer, 0, Count))
+            Loop
         Catch ex As IOException
         Catch ex As ObjectDisposedException
         End Try
+    End Sub
+
+    Private Sub Receive(ByVal Data As String)
+        SyncLock Received
+            Received.Append(Data)
+        End SyncLock
+        ' The args' constructor is not public.
+        RaiseEvent DataReceived(Me, CType(Activator.CreateInstance(GetType(SerialDataReceivedEventArgs), _
+            BindingFlags.NonPublic Or BindingFlags.Instance, Nothing, New Object() {SerialData.Chars}, Nothing), SerialDataReceivedEventArgs))
     End Sub
 End Class
