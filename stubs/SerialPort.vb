@@ -21,7 +21,7 @@ Public Class SerialPort
 
     Private Port As FileStream
     Private ReadOnly Received As New Text.StringBuilder
-    ''' <summary>The port that has each device open.</summary>
+    ''' <summary>The port that opened each device last.</summary>
     Private Shared ReadOnly Owners As New Dictionary(Of String, SerialPort)
 
     Public ReadOnly Property IsOpen() As Boolean
@@ -43,11 +43,7 @@ Public Class SerialPort
     End Sub
 
     Public Sub Close()
-        If Port Is Nothing Then Exit Sub
-        SyncLock Owners
-            If Owners(PortName) Is Me Then Owners.Remove(PortName)
-        End SyncLock
-        Port.Close()
+        If Port IsNot Nothing Then Port.Close()
         Port = Nothing
     End Sub
 
@@ -67,20 +63,21 @@ Public Class SerialPort
 
     ''' <summary>
     ''' A read still waiting when its stream closed takes the device's next bytes, so each read
-    ''' hands them to the port that has the device open then: after a reopen they are not lost.
+    ''' hands them to the port that opened the device last, if it is open: after a reopen they are
+    ''' not lost.
     ''' </summary>
     Private Shared Sub Read(ByVal Stream As FileStream, ByVal Device As String)
         Dim Buffer(1023) As Byte
         Dim Count As Integer
-        Dim Owner As SerialPort = Nothing
+        Dim Owner As SerialPort
         Try
             Do
                 Count = Stream.Read(Buffer, 0, Buffer.Length)
                 If Count = 0 Then Exit Do
                 SyncLock Owners
-                    Owners.TryGetValue(Device, Owner)
+                    Owner = Owners(Device)
                 End SyncLock
-                If Owner IsNot Nothing Then Owner.Receive(Text.Encoding.ASCII.GetString(Buffer, 0, Count))
+                If Owner.IsOpen Then Owner.Receive(Text.Encoding.ASCII.GetString(Buffer, 0, Count))
             Loop
         Catch ex As IOException
         Catch ex As ObjectDisposedException
