@@ -64,6 +64,7 @@ Public Class FormTests
             Assert.Empty(Form.LB.Items)
         End Using
     End Sub
+
     <Fact>
     Public Sub SerialSendSetsTheAddressAndJudgesTheReply()
         Using Form As frmMain = Shown()
@@ -86,11 +87,12 @@ Public Class FormTests
     <Fact>
     Public Sub SerialOpenNeedsAPortAndCloseClosesIt()
         Using Form As frmMain = Shown()
+            Dim SPort As Object = GetType(frmMain).GetProperty("SPort", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).GetValue(Form)
             Form.CmbComPort.SelectedIndex = -1
             Form.BtnOpen.PerformClick()
             Assert.Equal("Open,4800bps Not OK!", Form.LB.Items(Form.LB.Items.Count - 1))
+            Assert.True(SPort.IsOpen)
             Form.BtnClose.PerformClick()
-            Dim SPort As Object = GetType(frmMain).GetProperty("SPort", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).GetValue(Form)
             Assert.False(SPort.IsOpen)
         End Using
     End Sub
