@@ -15,6 +15,7 @@ Public Class frmMain
     ''' port's event thread, and Timer1_Tick reads and clears it on the UI thread.
     ''' </summary>
     Dim BufferData As String
+    Private ReadOnly BufferLock As New Object
     Private WithEvents SPort As New SerialPort   'IO.Ports.SerialPort
     Private WithEvents TCP As New TcpClient
     Dim ip As IPv5
@@ -181,9 +182,11 @@ Public Class frmMain
             End If
             Thread.Sleep(100)
             tmp = ""
-            tmp = BufferData & SPort.ReadExisting()
-            '改變讀到的值
-            BufferData = ChangeData(tmp)
+            SyncLock BufferLock
+                tmp = BufferData & SPort.ReadExisting()
+                '改變讀到的值
+                BufferData = ChangeData(tmp)
+            End SyncLock
 
         Catch ex As Exception
             MessageBox.Show(ex.Message)
@@ -198,16 +201,18 @@ Public Class frmMain
     ''' </summary>
     Private Sub Timer1_Tick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Timer1.Tick
         Dim ReString As String
-        If BufferData <> "" Then
-            '判斷是不是設定成功
-            ReString = ChangeData(BufferData)
-            If ReString = "T<06>" & CmbAddress.Text & "<03><0D><0A>" Then
-                AddLB(Lang("OK"))
-            Else
-                AddLB(Lang("NotOK"))
+        SyncLock BufferLock
+            If BufferData <> "" Then
+                '判斷是不是設定成功
+                ReString = ChangeData(BufferData)
+                If ReString = "T<06>" & CmbAddress.Text & "<03><0D><0A>" Then
+                    AddLB(Lang("OK"))
+                Else
+                    AddLB(Lang("NotOK"))
+                End If
+                BufferData = ""
             End If
-            BufferData = ""
-        End If
+        End SyncLock
     End Sub
     '發送
     Private Sub BtnSend_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
@@ -260,6 +265,8 @@ Public Class frmMain
                 Else ''<05>
                     '100702---->因為數字<08>會被 inStr 判斷為不存在?????
                     m = InStr(tmp, "<", CompareMethod.Binary) '去判斷是否括號是終止
+                    ' A '<' with no '>' after it is sent as typed.
+                    If InStr(tmp, ">", CompareMethod.Binary) = 0 Then Exit Do
 
                     ' "<0D>" -> Val("&H0D") = 13. Everything up to the first '>' is then dropped.
                     Ret &= Chr(Val("&H" & (Mid(tmp, InStr(tmp, "<", CompareMethod.Binary) + 1, 2))))
@@ -389,7 +396,9 @@ Public Class frmMain
             strPort = Me.txtPortNo.Text
             strIP = ip.ToString
 
-            ' A closed TcpClient cannot be reused, so each connect starts with a new one.
+            ' A closed TcpClient cannot be reused, so the earlier one is closed and each connect
+            ' starts with a new one.
+            TCP.Close()
             TCP = New TcpClient()
 
             If Not TCP.Connected Then
@@ -500,10 +509,10 @@ Public Class frmMain
 
                 Catch ex As ArgumentOutOfRangeException
                     ErrMSg = ex.Message
-                    GetData = ""
+                    Return ""
                 Catch ex As Exception
                     ErrMSg = ex.Message
-                    GetData = ""
+                    Return ""
                 End Try
 
                 Return ChangeData(myReadBuffer.ToString)

@@ -81,6 +81,11 @@ Public Class FormTests
             Form.CmbAddress.Text = "8"
             Form.BtnSend.PerformClick()
             WaitForLastLine(Form, "設定失敗")
+            ' A '<' with no '>' after it is sent as typed.
+            Dim GetCommand As Reflection.MethodInfo = GetType(frmMain).GetMethod("GetCommand", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance)
+            Dim Command = Threading.Tasks.Task.Run(Function() GetCommand.Invoke(Form, New Object() {"<06>NW<07"}))
+            Assert.True(Command.Wait(5000))
+            Assert.Equal(Chr(6) & "NW<07", Command.Result)
         End Using
     End Sub
 
