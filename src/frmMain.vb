@@ -9,7 +9,7 @@ Imports System.Globalization
 ''' uses.
 ''' </summary>
 Public Class frmMain
-    Public Langague As String
+    Public Language As String
     ''' <summary>
     ''' Serial reply text, already encoded by ChangeData. SPort_DataReceived appends to it on the
     ''' port's event thread, and Timer1_Tick reads and clears it on the UI thread.
@@ -82,7 +82,7 @@ Public Class frmMain
         ' Both menu items share this handler. Only the text "English" selects English strings;
         ' anything else gives Chinese.
         Dim mitem As ToolStripMenuItem = CType(sender, ToolStripMenuItem)
-        Langague = mitem.Text
+        Language = mitem.Text
         If mitem.Text = "English" Then
             MenuEng.Checked = True
             MenuCHT.Checked = False

@@ -4,10 +4,10 @@ Imports System.Threading
 Partial Public Class frmMain
     '選單改變語言
     Private Sub MenuLangText()
-        ' Rebuilds the command list and relabels the controls. Langague is empty until a menu item
+        ' Rebuilds the command list and relabels the controls. Language is empty until a menu item
         ' is clicked, so the first load shows Chinese.
         Me.cmbCommand.Items.Clear()
-        If Langague = "English" Then
+        If Language = "English" Then
             Me.cmbCommand.Items.AddRange(New Object() {"Reset", "Enable Compare Card Number", "Setting Records buffer", _
                                                        "Clear All Personal Access Map", "Receive Data", "Open Door", "Personal Access Map", "Initial Address"})
 
@@ -57,111 +57,111 @@ Partial Public Class frmMain
         ret = ""
         Select Case tMsg
             Case "CardNo"
-                If Langague = "English" Then
+                If Language = "English" Then
                     ret &= "=Card Number"
                 Else
                     ret &= "=卡號"
                 End If
             Case "pass"
-                If Langague = "English" Then
+                If Language = "English" Then
                     ret &= "=Password(0001~9999)"
                 Else
                     ret &= "=密碼(0001~9999)"
                 End If
             Case "NNNN"
-                If Langague = "English" Then
+                If Language = "English" Then
                     ret &= "=Recards,if NNNN=0000, it will clear the records. If NNNN=0100,it will recall 100 records."
                 Else
                     ret &= "=筆數,將讀卡記錄指標指向所指定的筆數,如果NNNN=0000,將會指向第0筆讀卡記錄(歸零)," & "如果NNNN=0100,指標將指向第100筆讀卡記錄"
                 End If
             Case "NNNNN"
-                If Langague = "English" Then
+                If Language = "English" Then
                     ret &= "=Recards,if NNNNN=00000, it will clear the read buffer. If NNNN=00100, " & _
                     "the will point the read buffer at the 100th read record."
                 Else
                     ret &= "=筆數,將讀卡記錄指標指向所指定的筆數,如果NNNNN=00000,將會指向第0筆讀卡記錄(歸零),如果NNNNN=00100,指標將指向第100筆讀卡記錄"
                 End If
             Case "FFFF"
-                If Langague = "English" Then
+                If Language = "English" Then
                     ret &= " is one of Function Codes, you can replace any F4 function code"
                 Else
                     ret &= "是卡機參數之一,你可以替換任何4位數的卡機F4參數"
                 End If
             Case "No adr"
-                If Langague = "English" Then
+                If Language = "English" Then
                     ret &= "Not choose Reader's address!"
                 Else
                     ret &= "沒有選擇卡機位址!"
                 End If
             Case "No"
-                If Langague = "English" Then
+                If Language = "English" Then
                     ret &= "No this command!"
                 Else
                     ret &= "沒有這個指令!"
                 End If
             Case "SM0001"
-                If Langague = "English" Then
+                If Language = "English" Then
                     ret &= ":0001=Clear the last card number={0,1,2},0002=" & _
                     "Clear the last card number={3,4,5,6},0003=Clear the last card number={7,8,9}"
                 Else
                     ret &= ":0001=清除卡號末位數0,1,2之卡號;0002=清除卡號末位數3,4,5,6之卡號,0003=清除卡號末位數7,8,9之卡號"
                 End If
             Case "6677"
-                If Langague = "English" Then
+                If Language = "English" Then
                     ret &= "6666=Add a card number, 7777=Delete a card number."
                 Else
                     ret &= "6666=新增卡號, 7777=刪除卡號"
                 End If
             Case "PID"
-                If Langague = "English" Then
+                If Language = "English" Then
                     ret &= "=Personal ID Number"
                 Else
                     ret &= "=身份證字號"
                 End If
             Case "PIDB"
-                If Langague = "English" Then
+                If Language = "English" Then
                     ret &= "=The last 9 digits of Personal ID Number"
                 Else
                     ret &= "=身份證字號末9碼"
                 End If
             Case "V"
-                If Langague = "English" Then
+                If Language = "English" Then
                     ret &= "=Card Version Number"
                 Else
                     ret &= "=卡片版次號"
                 End If
             Case "NAME"
-                If Langague = "English" Then
+                If Language = "English" Then
                     ret &= "=4 digits chinese name or 8 digits english name. If not enough 8 digits, please replace [space]"
                 Else
                     ret &= "=4位中文姓名或8位英文姓名,不足位數請補空白"
                 End If
             Case "NAME2"
-                If Langague = "English" Then
+                If Language = "English" Then
                     ret &= "= 8 digits english name. If not enough 8 digits, please replace [space]"
                 Else
                     ret &= "=8位英文姓名,不足位數請補空白"
                 End If
             Case "OK"
-                If Langague = "English" Then
+                If Language = "English" Then
                     ret &= "Setting Success"
                 Else
                     ret &= "設定成功"
                 End If
             Case "NotOK"
-                If Langague = "English" Then
+                If Language = "English" Then
                     ret &= "Setting Failed"
                 Else
                     ret &= "設定失敗"
                 End If
             Case "ConfusedCode"
-                If Langague = "English" Then
+                If Language = "English" Then
                     ret &= ", Confused Code"
                 Else
                     ret &= ", 其他回傳訊息可能是雜訊導致的亂碼"
                 End If
             Case "Initial Address"
-                If Langague = "English" Then
+                If Language = "English" Then
                     ret &= "Change the device's address. Notice:Do not put more than two device " & _
                     "in the line, or all of these device will change to the same address "
                 Else
@@ -170,19 +170,19 @@ Partial Public Class frmMain
                 End If
             ' The empty key has its own text, so Lang("") does not return "".
             Case ""
-                If Langague = "English" Then
+                If Language = "English" Then
                     ret &= ", No Response due to Communication is Not OK!"
                 Else
                     ret &= ", 沒有訊息是由於傳輸不通導致"
                 End If
             Case "ChangeAddress"
-                If Langague = "English" Then
+                If Language = "English" Then
                     ret &= "Change Address into "
                 Else
                     ret &= "變更卡機位址為"
                 End If
             Case "MeAPHint"
-                If Langague = "English" Then
+                If Language = "English" Then
                     ret &= "Please Choose the address and push [Send] button."
                 Else
                     ret &= "請選擇位址然後按下[發送]按鈕"
