@@ -63,8 +63,8 @@ Public Class frmMain
         Next
 
 #Region "masked text"
-        maskedTextBox1.TextMaskFormat = CType([Enum].Parse(GetType(MaskFormat), "IncludeLiterals"), MaskFormat)
-        maskedTextBox1.CutCopyMaskFormat = CType([Enum].Parse(GetType(MaskFormat), "IncludeLiterals"), MaskFormat)
+        maskedTextBox1.TextMaskFormat = MaskFormat.IncludeLiterals
+        maskedTextBox1.CutCopyMaskFormat = MaskFormat.IncludeLiterals
 
         ' Initialize form.
         SyncUIToControl()
