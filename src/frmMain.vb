@@ -71,7 +71,6 @@ Public Class frmMain
 
 #End Region
 
-        '設定P001
         maskedTextBox1.ValidatingType = GetType(IPv5)
 
         '初始化2 完成
