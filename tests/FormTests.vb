@@ -1,5 +1,5 @@
 ''' <summary>
-''' The jobs of shared/JOBS.md through frmMain, shown as the program shows it. The serial and TCP/IP
+''' What a user does in frmMain, shown as the program shows it. The serial and TCP/IP
 ''' tests need the reader stand-in on /dev/ttyS9 and 127.0.0.1:4001, as the README's test command
 ''' starts it.
 ''' </summary>
